@@ -1,0 +1,63 @@
+-- The library system's database for SQL Server: tables, stored procedures and first data.
+CREATE TABLE Administrator (
+    Name nvarchar(20) NOT NULL PRIMARY KEY,
+    Password nvarchar(20) NOT NULL
+)
+GO
+-- Flag: 1 = on the shelf, 0 = lent out.
+CREATE TABLE Book (
+    ID int NOT NULL PRIMARY KEY,
+    Name nvarchar(50) NOT NULL,
+    Anchor nvarchar(50) NOT NULL,
+    Publisher nvarchar(50) NOT NULL,
+    Price float NOT NULL,
+    PublishDate datetime NOT NULL,
+    Flag int NOT NULL
+)
+GO
+-- RemainNumber: how many more books the reader may borrow.
+CREATE TABLE Students (
+    SID int IDENTITY(1,1) PRIMARY KEY,
+    Sno nvarchar(20) NOT NULL UNIQUE,
+    Name nvarchar(20) NOT NULL,
+    RemainNumber int NOT NULL
+)
+GO
+-- The loans a reader has now.
+CREATE TABLE S_BS_Book (
+    ID int NOT NULL,
+    Name nvarchar(50) NOT NULL,
+    BeginDate datetime NOT NULL,
+    RemainDays int NOT NULL,
+    Sno nvarchar(20) NOT NULL
+)
+GO
+-- One row a loan; ReturnDate stays NULL until the book comes back.
+CREATE TABLE Book_HisTory (
+    HID int IDENTITY(1,1) PRIMARY KEY,
+    BookID int NOT NULL,
+    BookName nvarchar(50) NOT NULL,
+    SID int NOT NULL,
+    LendDate datetime NOT NULL,
+    ReturnDate datetime NULL
+)
+GO
+CREATE PROCEDURE Lend @SID int, @ID int AS
+INSERT INTO S_BS_Book (ID, Name, BeginDate, RemainDays, Sno)
+    SELECT ID, Name, GETDATE(), 30, (SELECT Sno FROM Students WHERE SID = @SID) FROM Book WHERE ID = @ID;
+UPDATE Book SET Flag = 0 WHERE ID = @ID;
+UPDATE Students SET RemainNumber = RemainNumber - 1 WHERE SID = @SID;
+GO
+CREATE PROCEDURE guihuan @SID int, @ID int AS
+DELETE FROM S_BS_Book WHERE ID = @ID AND Sno = (SELECT Sno FROM Students WHERE SID = @SID);
+UPDATE Book SET Flag = 1 WHERE ID = @ID;
+UPDATE Students SET RemainNumber = RemainNumber + 1 WHERE SID = @SID;
+GO
+CREATE PROCEDURE Book_HisTory_Insert @SID int, @ID int AS
+INSERT INTO Book_HisTory (BookID, BookName, SID, LendDate) SELECT ID, Name, @SID, GETDATE() FROM Book WHERE ID = @ID;
+GO
+CREATE PROCEDURE Book_HisTory_Update @SID int, @ID int AS
+UPDATE Book_HisTory SET ReturnDate = GETDATE() WHERE BookID = @ID AND SID = @SID AND ReturnDate IS NULL;
+GO
+INSERT INTO Administrator VALUES ('admin', 'admin')
+GO
