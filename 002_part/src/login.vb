@@ -25,7 +25,6 @@ Public Class login
                 Me.ComboBox1.Items.Add(myrd.Item("Name"))
             End While
             Me.ComboBox1.SelectedIndex = 0
-            ad = Me.ComboBox1.Text
             Me.ComboBox1.Focus()
             mycon.Close()
         Catch ex As Exception
@@ -75,8 +74,9 @@ Public Class login
             书籍信息维护ToolStripMenuItem.Enabled = True
             读者信息查询ToolStripMenuItem.Enabled = True
             新增书籍管理ToolStripMenuItem.Enabled = True
+            ad = Convert.ToString(Me.ComboBox1.SelectedItem)
             MessageBox.Show("恭喜你登陆成功!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Me.Close()
+            Me.DialogResult = DialogResult.OK
         End If
     End Sub
     '取消按钮事件

@@ -1,0 +1,35 @@
+Module Module1
+    '所有窗体共用的数据库连接，连接字符串见 App.config
+    Public mycon As New SqlConnection(Configuration.ConfigurationManager.ConnectionStrings("library").ConnectionString)
+    '登陆的管理员
+    Public ad As String
+
+    '程序入口：先登陆，登陆成功后才打开主窗体
+    Sub Main()
+        Application.EnableVisualStyles()
+        Dim frm As New login
+        Try
+            frm.ShowDialog()
+        Catch ex As ObjectDisposedException
+            '数据库错误时登陆窗体在加载中调用 Application.Exit，窗体已释放，程序结束
+            Return
+        End Try
+        If frm.DialogResult = DialogResult.OK Then Application.Run(New mainpro)
+    End Sub
+
+    '把查询结果逐行填到 ListView 中，第一列作为项，其余作为子项
+    Public Sub FillListView(ByVal lv As ListView, ByVal cmd As SqlCommand)
+        lv.Items.Clear()
+        Dim ds As New DataSet
+        Dim dtap As New SqlDataAdapter(cmd)
+        dtap.Fill(ds, "information")
+        For Each row As DataRow In ds.Tables("information").Rows
+            Dim oListViewItem As New ListViewItem
+            oListViewItem.Text = row.Item(0) & ""
+            For i As Integer = 1 To ds.Tables("information").Columns.Count - 1
+                oListViewItem.SubItems.Add(row.Item(i) & "")
+            Next
+            lv.Items.Add(oListViewItem)
+        Next
+    End Sub
+End Module
