@@ -1,0 +1,55 @@
+Partial Class AdminMaintenance
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.ComboBox1 = New System.Windows.Forms.ComboBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.Button3 = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        Me.Label1.Location = New System.Drawing.Point(40, 40)
+        Me.Label1.Size = New System.Drawing.Size(80, 23)
+        Me.Label1.Text = "管理员名称"
+        Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox1.Location = New System.Drawing.Point(140, 40)
+        Me.ComboBox1.Size = New System.Drawing.Size(140, 20)
+        Me.ComboBox1.TabIndex = 0
+        Me.Label2.Location = New System.Drawing.Point(40, 88)
+        Me.Label2.Size = New System.Drawing.Size(80, 23)
+        Me.Label2.Text = "新 密 码"
+        Me.TextBox1.Location = New System.Drawing.Point(140, 88)
+        Me.TextBox1.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.TextBox1.Size = New System.Drawing.Size(140, 21)
+        Me.TextBox1.TabIndex = 1
+        Me.Button1.Location = New System.Drawing.Point(30, 144)
+        Me.Button1.Size = New System.Drawing.Size(75, 23)
+        Me.Button1.TabIndex = 2
+        Me.Button1.Text = "修改密码"
+        Me.Button2.Location = New System.Drawing.Point(125, 144)
+        Me.Button2.Size = New System.Drawing.Size(75, 23)
+        Me.Button2.TabIndex = 3
+        Me.Button2.Text = "删除"
+        Me.Button3.Location = New System.Drawing.Point(220, 144)
+        Me.Button3.Size = New System.Drawing.Size(75, 23)
+        Me.Button3.TabIndex = 4
+        Me.Button3.Text = "取消"
+        Me.ClientSize = New System.Drawing.Size(320, 200)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.ComboBox1, Me.Label2, Me.TextBox1, Me.Button1, Me.Button2, Me.Button3})
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.Name = "AdminMaintenance"
+        Me.Text = "管理员维护"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+End Class
