@@ -23,7 +23,7 @@ Partial Class Lend_HisTory
         Me.Button1.Size = New System.Drawing.Size(75, 23)
         Me.Button1.TabIndex = 1
         Me.Button1.Text = "查询"
-        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {New System.Windows.Forms.ColumnHeader With {.Text = "书籍编号", .Width = 80}, New System.Windows.Forms.ColumnHeader With {.Text = "书籍名称", .Width = 80}, New System.Windows.Forms.ColumnHeader With {.Text = "借阅时间", .Width = 80}, New System.Windows.Forms.ColumnHeader With {.Text = "归还时间", .Width = 80}})
+        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {New System.Windows.Forms.ColumnHeader With {.Text = "书籍编号", .Width = 80}, New System.Windows.Forms.ColumnHeader With {.Text = "书籍名称", .Width = 80}, New System.Windows.Forms.ColumnHeader With {.Text = "借阅时间", .Width = 130}, New System.Windows.Forms.ColumnHeader With {.Text = "归还时间", .Width = 130}})
         Me.ListView1.FullRowSelect = True
         Me.ListView1.Location = New System.Drawing.Point(24, 64)
         Me.ListView1.Size = New System.Drawing.Size(440, 220)

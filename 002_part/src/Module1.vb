@@ -6,7 +6,6 @@ Module Module1
 
     '程序入口：先登陆，登陆成功后才打开主窗体
     Sub Main()
-        Application.EnableVisualStyles()
         Dim frm As New login
         Try
             frm.ShowDialog()

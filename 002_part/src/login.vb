@@ -77,6 +77,7 @@ Public Class login
             ad = Convert.ToString(Me.ComboBox1.SelectedItem)
             MessageBox.Show("恭喜你登陆成功!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.DialogResult = DialogResult.OK
+            Me.Close()
         End If
     End Sub
     '取消按钮事件
