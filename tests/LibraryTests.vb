@@ -152,8 +152,12 @@ Public Class LibraryTests
         f.ListView1.Items(shelf().IndexOf(CStr(id))).Selected = True
         Assert.Equal({"恭喜|借阅成功!"}, Answer(AddressOf f.Button2.PerformClick))
         Assert.DoesNotContain(CStr(id), shelf())
-        Assert.Equal(CStr(id), f.ListView2.Items.Cast(Of ListViewItem)().Single().Text)
+        Dim loan As ListViewItem = f.ListView2.Items.Cast(Of ListViewItem)().Single()
+        Assert.Equal({CStr(id), "30"}, {loan.Text, loan.SubItems(3).Text})
         Assert.Equal(1, Sql("select Count(*) from Book_HisTory where BookID=@p0 and ReturnDate is null", id))
+        Sql("update Loans set BeginDate=@p0 where ID=@p1", Date.Now.AddDays(-12).ToString("yyyy-MM-dd HH:mm:ss"), id)
+        Assert.Empty(Answer(AddressOf f.Button1.PerformClick))
+        Assert.Equal("18", f.ListView2.Items(0).SubItems(3).Text)
         f.ListView1.Items(0).Selected = True
         Assert.Equal({"提醒|该读者不能在借!"}, Answer(AddressOf f.Button2.PerformClick))
         Assert.Equal({"提醒|请选种你要归还的书籍"}, Answer(AddressOf f.Button3.PerformClick))

@@ -24,13 +24,16 @@ CREATE TABLE Students (
 )
 GO
 -- The loans a reader has now.
-CREATE TABLE S_BS_Book (
+CREATE TABLE Loans (
     ID int NOT NULL,
     Name nvarchar(50) NOT NULL,
     BeginDate datetime NOT NULL,
-    RemainDays int NOT NULL,
     Sno nvarchar(20) NOT NULL
 )
+GO
+-- Each loan with the days left of its 30-day loan period.
+CREATE VIEW S_BS_Book AS
+SELECT ID, Name, BeginDate, 30 - DATEDIFF(day, BeginDate, GETDATE()) AS RemainDays, Sno FROM Loans
 GO
 -- One row a loan; ReturnDate stays NULL until the book comes back.
 CREATE TABLE Book_HisTory (
@@ -43,13 +46,13 @@ CREATE TABLE Book_HisTory (
 )
 GO
 CREATE PROCEDURE Lend @SID int, @ID int AS
-INSERT INTO S_BS_Book (ID, Name, BeginDate, RemainDays, Sno)
-    SELECT ID, Name, GETDATE(), 30, (SELECT Sno FROM Students WHERE SID = @SID) FROM Book WHERE ID = @ID;
+INSERT INTO Loans (ID, Name, BeginDate, Sno)
+    SELECT ID, Name, GETDATE(), (SELECT Sno FROM Students WHERE SID = @SID) FROM Book WHERE ID = @ID;
 UPDATE Book SET Flag = 0 WHERE ID = @ID;
 UPDATE Students SET RemainNumber = RemainNumber - 1 WHERE SID = @SID;
 GO
 CREATE PROCEDURE guihuan @SID int, @ID int AS
-DELETE FROM S_BS_Book WHERE ID = @ID AND Sno = (SELECT Sno FROM Students WHERE SID = @SID);
+DELETE FROM Loans WHERE ID = @ID AND Sno = (SELECT Sno FROM Students WHERE SID = @SID);
 UPDATE Book SET Flag = 1 WHERE ID = @ID;
 UPDATE Students SET RemainNumber = RemainNumber + 1 WHERE SID = @SID;
 GO

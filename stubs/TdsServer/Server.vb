@@ -272,6 +272,8 @@ Public Class Server
 
     ' Runs SQL on SQLite, with the T-SQL that SQLite lacks put in its terms: a table for a query, else the row count.
     Private Function Run(ByVal sql As String, ByVal args As Dictionary(Of String, Object)) As Object
+        ' DATEDIFF(day, a, b) counts the day boundaries crossed from a to b.
+        sql = Regex.Replace(sql, "\bDATEDIFF\s*\(\s*day\s*,\s*((?:[^,()]|\([^()]*\))+?)\s*,\s*((?:[^,()]|\([^()]*\))+?)\s*\)", "CAST(julianday(date($2)) - julianday(date($1)) AS INTEGER)", RegexOptions.IgnoreCase)
         sql = Regex.Replace(sql, "\bGETDATE\s*\(\s*\)", "datetime('now', 'localtime')", RegexOptions.IgnoreCase)
         sql = Regex.Replace(sql, "\bint\s+IDENTITY\s*\(\s*\d+\s*,\s*\d+\s*\)", "INTEGER", RegexOptions.IgnoreCase)
         Using cmd As New SqliteCommand(sql, db)
