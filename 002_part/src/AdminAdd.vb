@@ -15,20 +15,13 @@ Partial Class AdminAdd
             MessageBox.Show("密码不能为空!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
-        Try
-            If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim cmd As New SqlCommand("insert into Administrator values(@Name,@Password)", mycon)
-            cmd.Parameters.AddWithValue("@Name", Me.TextBox1.Text)
-            cmd.Parameters.AddWithValue("@Password", Me.TextBox2.Text)
-            cmd.ExecuteNonQuery()
-            mycon.Close()
-            MessageBox.Show("恭喜你，保存成功！", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Dim cmd As New SqlCommand("insert into Administrator values(@Name,@Password)", mycon)
+        cmd.Parameters.AddWithValue("@Name", Me.TextBox1.Text)
+        cmd.Parameters.AddWithValue("@Password", Me.TextBox2.Text)
+        If ExecuteAndReport(cmd, "恭喜你，保存成功！", "提醒") Then
             Me.TextBox1.Text = ""
             Me.TextBox2.Text = ""
-        Catch ex As Exception
-            mycon.Close()
-            MessageBox.Show(ex.Message)
-        End Try
+        End If
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -7,18 +7,7 @@ Partial Class AdminMaintenance
 
     '把管理员名称读到 ComboBox 中
     Private Sub ReadDataToComboBox()
-        Try
-            Me.ComboBox1.Items.Clear()
-            If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim myread As SqlDataReader = New SqlCommand("select Name from Administrator", mycon).ExecuteReader()
-            While myread.Read()
-                Me.ComboBox1.Items.Add(myread.Item("Name"))
-            End While
-            myread.Close()
-            mycon.Close()
-        Catch ex As Exception
-            MessageBox.Show(ex.Message)
-        End Try
+        FillComboBox(Me.ComboBox1, "select Name from Administrator")
     End Sub
 
     Private Sub AdminMaintenance_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -27,18 +16,10 @@ Partial Class AdminMaintenance
 
     '执行一条以所选管理员为条件的语句
     Private Sub Save(ByVal sql As String, ByVal message As String)
-        Try
-            If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim cmd As New SqlCommand(sql, mycon)
-            cmd.Parameters.AddWithValue("@Name", Me.ComboBox1.Text)
-            cmd.Parameters.AddWithValue("@Password", Me.TextBox1.Text)
-            cmd.ExecuteNonQuery()
-            mycon.Close()
-            MessageBox.Show(message, "恭喜", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        Catch ex As Exception
-            mycon.Close()
-            MessageBox.Show(ex.Message)
-        End Try
+        Dim cmd As New SqlCommand(sql, mycon)
+        cmd.Parameters.AddWithValue("@Name", Me.ComboBox1.Text)
+        cmd.Parameters.AddWithValue("@Password", Me.TextBox1.Text)
+        ExecuteAndReport(cmd, message, "恭喜")
         Me.TextBox1.Text = ""
     End Sub
 

@@ -11,17 +11,9 @@ Partial Class Book_Select
             MessageBox.Show("书籍名称选项不能为空!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        Try
-            Dim cmd As New SqlCommand("select ID,Name,Anchor,Publisher,Price,PublishDate from Book where Name like @Name", mycon)
-            cmd.Parameters.AddWithValue("@Name", "%" & Me.TextBox1.Text & "%")
-            FillListView(Me.ListView1, cmd)
-            If Me.ListView1.Items.Count = 0 Then
-                MessageBox.Show("没有找到该书籍!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            End If
-        Catch ex As Exception
-            mycon.Close()
-            MessageBox.Show(ex.Message)
-        End Try
+        Dim cmd As New SqlCommand("select ID,Name,Anchor,Publisher,Price,PublishDate from Book where Name like @Name", mycon)
+        cmd.Parameters.AddWithValue("@Name", "%" & Me.TextBox1.Text & "%")
+        FillListView(Me.ListView1, cmd, "没有找到该书籍!")
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -11,17 +11,9 @@ Partial Class Lend_HisTory
             MessageBox.Show("输入的学号选项不能为空!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        Try
-            Dim cmd As New SqlCommand("select h.BookID,h.BookName,h.LendDate,h.ReturnDate from Book_HisTory h,Students s where h.SID=s.SID and s.Sno=@Sno", mycon)
-            cmd.Parameters.AddWithValue("@Sno", Me.TextBox1.Text)
-            FillListView(Me.ListView1, cmd)
-            If Me.ListView1.Items.Count = 0 Then
-                MessageBox.Show("没有该学号的借阅记录!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            End If
-        Catch ex As Exception
-            mycon.Close()
-            MessageBox.Show(ex.Message)
-        End Try
+        Dim cmd As New SqlCommand("select h.BookID,h.BookName,h.LendDate,h.ReturnDate from Book_HisTory h,Students s where h.SID=s.SID and s.Sno=@Sno", mycon)
+        cmd.Parameters.AddWithValue("@Sno", Me.TextBox1.Text)
+        FillListView(Me.ListView1, cmd, "没有该学号的借阅记录!")
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -16,19 +16,58 @@ Module Module1
         If frm.DialogResult = DialogResult.OK Then Application.Run(New mainpro)
     End Sub
 
-    '把查询结果逐行填到 ListView 中，第一列作为项，其余作为子项
-    Public Sub FillListView(ByVal lv As ListView, ByVal cmd As SqlCommand)
-        lv.Items.Clear()
-        Dim ds As New DataSet
-        Dim dtap As New SqlDataAdapter(cmd)
-        dtap.Fill(ds, "information")
-        For Each row As DataRow In ds.Tables("information").Rows
-            Dim oListViewItem As New ListViewItem
-            oListViewItem.Text = row.Item(0) & ""
-            For i As Integer = 1 To ds.Tables("information").Columns.Count - 1
-                oListViewItem.SubItems.Add(row.Item(i) & "")
+    '把查询结果逐行填到 ListView 中，第一列作为项，其余作为子项；没有结果时显示 notFound
+    Public Sub FillListView(ByVal lv As ListView, ByVal cmd As SqlCommand, ByVal notFound As String)
+        Try
+            lv.Items.Clear()
+            Dim ds As New DataSet
+            Dim dtap As New SqlDataAdapter(cmd)
+            dtap.Fill(ds, "information")
+            For Each row As DataRow In ds.Tables("information").Rows
+                Dim oListViewItem As New ListViewItem
+                oListViewItem.Text = row.Item(0) & ""
+                For i As Integer = 1 To ds.Tables("information").Columns.Count - 1
+                    oListViewItem.SubItems.Add(row.Item(i) & "")
+                Next
+                lv.Items.Add(oListViewItem)
             Next
-            lv.Items.Add(oListViewItem)
-        Next
+            If lv.Items.Count = 0 Then
+                MessageBox.Show(notFound, "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End If
+        Catch ex As Exception
+            mycon.Close()
+            MessageBox.Show(ex.Message)
+        End Try
     End Sub
+
+    '把查询结果的第一列读到 ComboBox 中
+    Public Sub FillComboBox(ByVal cb As ComboBox, ByVal sql As String)
+        Try
+            cb.Items.Clear()
+            If mycon.State = ConnectionState.Closed Then mycon.Open()
+            Dim myread As SqlDataReader = New SqlCommand(sql, mycon).ExecuteReader()
+            While myread.Read()
+                cb.Items.Add(myread.Item(0))
+            End While
+            myread.Close()
+            mycon.Close()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+    End Sub
+
+    '执行一条增删改语句，成功时显示 message，出错时显示错误；返回是否成功
+    Public Function ExecuteAndReport(ByVal cmd As SqlCommand, ByVal message As String, ByVal title As String) As Boolean
+        Try
+            If mycon.State = ConnectionState.Closed Then mycon.Open()
+            cmd.ExecuteNonQuery()
+            mycon.Close()
+            MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return True
+        Catch ex As Exception
+            mycon.Close()
+            MessageBox.Show(ex.Message)
+            Return False
+        End Try
+    End Function
 End Module

@@ -36,20 +36,11 @@ Partial Class ReaderAdd
     '增加按钮：保存新的读者
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If CheckData() = False Then Exit Sub
-        Try
-            If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim cmd As New SqlCommand("insert into Students (Sno,Name,RemainNumber) values(@Sno,@Name,@RemainNumber)", mycon)
-            cmd.Parameters.AddWithValue("@Sno", Me.TextBox1.Text)
-            cmd.Parameters.AddWithValue("@Name", Me.TextBox2.Text)
-            cmd.Parameters.AddWithValue("@RemainNumber", Me.TextBox3.Text)
-            cmd.ExecuteNonQuery()
-            mycon.Close()
-            MessageBox.Show("恭喜你，保存成功！", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ClearData()
-        Catch ex As Exception
-            mycon.Close()
-            MessageBox.Show(ex.Message)
-        End Try
+        Dim cmd As New SqlCommand("insert into Students (Sno,Name,RemainNumber) values(@Sno,@Name,@RemainNumber)", mycon)
+        cmd.Parameters.AddWithValue("@Sno", Me.TextBox1.Text)
+        cmd.Parameters.AddWithValue("@Name", Me.TextBox2.Text)
+        cmd.Parameters.AddWithValue("@RemainNumber", Me.TextBox3.Text)
+        If ExecuteAndReport(cmd, "恭喜你，保存成功！", "提醒") Then ClearData()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -7,18 +7,7 @@ Partial Class ReaderMaintenance
 
     '把读者学号读到 ComboBox 中
     Private Sub ReadDataToComboBox()
-        Try
-            Me.ComboBox1.Items.Clear()
-            If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim myread As SqlDataReader = New SqlCommand("select Sno from Students", mycon).ExecuteReader()
-            While myread.Read()
-                Me.ComboBox1.Items.Add(myread.Item("Sno"))
-            End While
-            myread.Close()
-            mycon.Close()
-        Catch ex As Exception
-            MessageBox.Show(ex.Message)
-        End Try
+        FillComboBox(Me.ComboBox1, "select Sno from Students")
         Me.TextBox1.Text = ""
         Me.TextBox2.Text = ""
     End Sub
@@ -59,19 +48,11 @@ Partial Class ReaderMaintenance
             MessageBox.Show("可借书数必须为数字!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
-        Try
-            If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim cmd As New SqlCommand("update Students set Name=@Name,RemainNumber=@RemainNumber where Sno=@Sno", mycon)
-            cmd.Parameters.AddWithValue("@Name", Me.TextBox1.Text)
-            cmd.Parameters.AddWithValue("@RemainNumber", Me.TextBox2.Text)
-            cmd.Parameters.AddWithValue("@Sno", Me.ComboBox1.Text)
-            cmd.ExecuteNonQuery()
-            mycon.Close()
-            MessageBox.Show("更新成功！", "恭喜", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        Catch ex As Exception
-            mycon.Close()
-            MessageBox.Show(ex.Message)
-        End Try
+        Dim cmd As New SqlCommand("update Students set Name=@Name,RemainNumber=@RemainNumber where Sno=@Sno", mycon)
+        cmd.Parameters.AddWithValue("@Name", Me.TextBox1.Text)
+        cmd.Parameters.AddWithValue("@RemainNumber", Me.TextBox2.Text)
+        cmd.Parameters.AddWithValue("@Sno", Me.ComboBox1.Text)
+        ExecuteAndReport(cmd, "更新成功！", "恭喜")
     End Sub
 
     '删除按钮
@@ -80,17 +61,9 @@ Partial Class ReaderMaintenance
             MessageBox.Show("请选择读者!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
-        Try
-            If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim cmd As New SqlCommand("delete from Students where Sno=@Sno", mycon)
-            cmd.Parameters.AddWithValue("@Sno", Me.ComboBox1.Text)
-            cmd.ExecuteNonQuery()
-            mycon.Close()
-            MessageBox.Show("删除成功！", "恭喜", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        Catch ex As Exception
-            mycon.Close()
-            MessageBox.Show(ex.Message)
-        End Try
+        Dim cmd As New SqlCommand("delete from Students where Sno=@Sno", mycon)
+        cmd.Parameters.AddWithValue("@Sno", Me.ComboBox1.Text)
+        ExecuteAndReport(cmd, "删除成功！", "恭喜")
         ReadDataToComboBox()
     End Sub
 

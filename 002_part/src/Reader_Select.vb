@@ -11,18 +11,10 @@ Partial Class Reader_Select
             MessageBox.Show("学号或姓名选项不能为空!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        Try
-            Dim cmd As New SqlCommand("select Sno,Name,RemainNumber from Students where Sno=@Sno or Name like @Name", mycon)
-            cmd.Parameters.AddWithValue("@Sno", Me.TextBox1.Text)
-            cmd.Parameters.AddWithValue("@Name", "%" & Me.TextBox1.Text & "%")
-            FillListView(Me.ListView1, cmd)
-            If Me.ListView1.Items.Count = 0 Then
-                MessageBox.Show("没有找到该读者!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            End If
-        Catch ex As Exception
-            mycon.Close()
-            MessageBox.Show(ex.Message)
-        End Try
+        Dim cmd As New SqlCommand("select Sno,Name,RemainNumber from Students where Sno=@Sno or Name like @Name", mycon)
+        cmd.Parameters.AddWithValue("@Sno", Me.TextBox1.Text)
+        cmd.Parameters.AddWithValue("@Name", "%" & Me.TextBox1.Text & "%")
+        FillListView(Me.ListView1, cmd, "没有找到该读者!")
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
