@@ -11,6 +11,10 @@ Public Class ScreenTests
         Assert.Equal({"提醒|密码不能为空!"}, Answer(AddressOf f.Button1.PerformClick))
         f.TextBox2.Text = "pw"
         Assert.Equal({"提醒|恭喜你，保存成功！"}, Answer(AddressOf f.Button1.PerformClick))
+        Assert.Equal("", f.TextBox1.Text)
+        f.TextBox1.Text = "qian" : f.TextBox2.Text = "pw"
+        Assert.DoesNotContain("恭喜", Answer(AddressOf f.Button1.PerformClick).Single())
+        Assert.Equal("qian", f.TextBox1.Text)
         Dim login As login = Open(Of login)()
         login.ComboBox1.SelectedItem = "qian"
         login.TextBox1.Text = "pw"
