@@ -11,7 +11,7 @@ Public Class LibraryTests
     End Function
 
     <Fact> Sub StartListsAdministratorsAndLoginOpensMainWindowTitledWithTheName()
-        Sql("insert into Administrator values('zhao','pw')")
+        Sql("insert into Administrator values('zhao',@p0)", HashPassword("pw"))
         Dim frm As login = Nothing
         Dim names As New List(Of Object)
         Dim trayEnabled As Boolean

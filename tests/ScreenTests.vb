@@ -12,6 +12,7 @@ Public Class ScreenTests
         f.TextBox2.Text = "pw"
         Assert.Equal({"提醒|恭喜你，保存成功！"}, Answer(AddressOf f.Button1.PerformClick))
         Assert.Equal("", f.TextBox1.Text)
+        Assert.NotEqual("pw", Sql("select Password from Administrator where Name='qian'"))
         f.TextBox1.Text = "qian" : f.TextBox2.Text = "pw"
         Assert.DoesNotContain("恭喜", Answer(AddressOf f.Button1.PerformClick).Single())
         Assert.Equal("qian", f.TextBox1.Text)
@@ -23,14 +24,14 @@ Public Class ScreenTests
     End Sub
 
     <Fact> Sub AdminMaintenanceChangesThePasswordAndDeletes()
-        Sql("insert into Administrator values('sun','old')")
+        Sql("insert into Administrator values('sun',@p0)", HashPassword("old"))
         Dim f As AdminMaintenance = Open(Of AdminMaintenance)()
         Assert.Equal({"提醒|请选择管理员!"}, Answer(AddressOf f.Button1.PerformClick))
         f.ComboBox1.SelectedItem = "sun"
         Assert.Equal({"提醒|密码不能为空!"}, Answer(AddressOf f.Button1.PerformClick))
         f.TextBox1.Text = "new"
         Assert.Equal({"恭喜|修改成功！"}, Answer(AddressOf f.Button1.PerformClick))
-        Assert.Equal("new", Sql("select Password from Administrator where Name='sun'"))
+        Assert.True(PasswordMatches("new", Sql("select Password from Administrator where Name='sun'")))
         f.ComboBox1.SelectedItem = "sun"
         Assert.Equal({"恭喜|删除成功！"}, Answer(AddressOf f.Button2.PerformClick))
         Assert.Equal(0, Sql("select Count(*) from Administrator where Name='sun'"))

@@ -1,7 +1,8 @@
 -- The library system's database for SQL Server: tables, stored procedures and first data.
+-- Password: a salted PBKDF2 hash, "salt:hash" in Base64 (Module1.HashPassword), never the password itself.
 CREATE TABLE Administrator (
     Name nvarchar(20) NOT NULL PRIMARY KEY,
-    Password nvarchar(20) NOT NULL
+    Password nvarchar(100) NOT NULL
 )
 GO
 -- Flag: 1 = on the shelf, 0 = lent out.
@@ -62,5 +63,6 @@ GO
 CREATE PROCEDURE Book_HisTory_Update @SID int, @ID int AS
 UPDATE Book_HisTory SET ReturnDate = GETDATE() WHERE BookID = @ID AND SID = @SID AND ReturnDate IS NULL;
 GO
-INSERT INTO Administrator VALUES ('admin', 'admin')
+-- The first administrator: admin, password admin.
+INSERT INTO Administrator VALUES ('admin', 'mWHSo/+/QIw9JUa9zpCq+Q==:xuMuPrTLC0Rr4G396Y2hfKXkOcHVncZuDM4FykbsA1U=')
 GO

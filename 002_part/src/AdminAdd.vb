@@ -17,7 +17,7 @@ Partial Class AdminAdd
         End If
         Dim cmd As New SqlCommand("insert into Administrator values(@Name,@Password)", mycon)
         cmd.Parameters.AddWithValue("@Name", Me.TextBox1.Text)
-        cmd.Parameters.AddWithValue("@Password", Me.TextBox2.Text)
+        cmd.Parameters.AddWithValue("@Password", HashPassword(Me.TextBox2.Text))
         If ExecuteAndReport(cmd, "恭喜你，保存成功！", "提醒") Then
             Me.TextBox1.Text = ""
             Me.TextBox2.Text = ""

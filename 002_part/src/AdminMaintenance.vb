@@ -18,7 +18,7 @@ Partial Class AdminMaintenance
     Private Sub Save(ByVal sql As String, ByVal message As String)
         Dim cmd As New SqlCommand(sql, mycon)
         cmd.Parameters.AddWithValue("@Name", Me.ComboBox1.Text)
-        cmd.Parameters.AddWithValue("@Password", Me.TextBox1.Text)
+        cmd.Parameters.AddWithValue("@Password", HashPassword(Me.TextBox1.Text))
         ExecuteAndReport(cmd, message, "恭喜")
         Me.TextBox1.Text = ""
     End Sub

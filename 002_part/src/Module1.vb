@@ -16,6 +16,22 @@ Module Module1
         If frm.DialogResult = DialogResult.OK Then Application.Run(New mainpro)
     End Sub
 
+    '管理员的口令只保存加盐的 PBKDF2 散列，格式为 "盐:散列"（都是 Base64）
+    Private Const HashIterations As Integer = 100000
+
+    Public Function HashPassword(ByVal password As String) As String
+        Dim kdf As New Rfc2898DeriveBytes(password, 16, HashIterations, HashAlgorithmName.SHA256)
+        Return Convert.ToBase64String(kdf.Salt) & ":" & Convert.ToBase64String(kdf.GetBytes(32))
+    End Function
+
+    '输入的口令与保存的散列相符时返回 True；没有该管理员（stored 为 Nothing）时返回 False
+    Public Function PasswordMatches(ByVal password As String, ByVal stored As Object) As Boolean
+        Dim parts() As String = Convert.ToString(stored).Split(":"c)
+        If parts.Length <> 2 Then Return False
+        Dim kdf As New Rfc2898DeriveBytes(password, Convert.FromBase64String(parts(0)), HashIterations, HashAlgorithmName.SHA256)
+        Return Convert.ToBase64String(kdf.GetBytes(32)) = parts(1)
+    End Function
+
     '把查询结果逐行填到 ListView 中，第一列作为项，其余作为子项；没有结果时显示 notFound
     Public Sub FillListView(ByVal lv As ListView, ByVal cmd As SqlCommand, ByVal notFound As String)
         Try

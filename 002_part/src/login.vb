@@ -49,11 +49,10 @@ Public Class login
         If mycon.State = ConnectionState.Closed Then
             mycon.Open()
         End If
-        Dim sqlString As String = "select Count(*) from Administrator Where Name=@Name and Password=@Password"
+        Dim sqlString As String = "select Password from Administrator Where Name=@Name"
         Dim mycom As New SqlCommand(sqlString, mycon)
         mycom.Parameters.AddWithValue("@Name", Convert.ToString(Me.ComboBox1.SelectedItem))
-        mycom.Parameters.AddWithValue("@Password", Me.TextBox1.Text)
-        If mycom.ExecuteScalar() <> 1 Then
+        If Not PasswordMatches(Me.TextBox1.Text, mycom.ExecuteScalar()) Then
             i += 1
             If i > 3 Then
                 MsgBox("你已经3次输入错误密码！请下次在登陆吧！")
