@@ -84,6 +84,8 @@ Public Class LibraryTests
         Dim f As BookAdd = Open(Of BookAdd)()
         Dim last As Integer = CInt(Sql("select Count(*) from Book")) + 2000
         Sql("insert into Book values(@p0,'末','作者','出版社',1,'2020-01-01',0)", last)
+        ' A lower ID stored after the highest one: the new ID still follows the highest.
+        Sql("insert into Book values(@p0,'前','作者','出版社',1,'2020-01-01',0)", last - 1)
         For Each viaEnter As Boolean In {False, True}
             f.TextBox2.Text = "新书" & viaEnter : f.TextBox3.Text = "作者" : f.TextBox4.Text = "出版社"
             f.TextBox5.Text = "12.5" : f.TextBox6.Text = "2021-03-04"

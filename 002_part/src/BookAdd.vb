@@ -83,15 +83,15 @@ Partial Class BookAdd
             mycon.Open()
         End If
         Dim ds As New DataSet
-        Dim da As New SqlDataAdapter("select ID,Name,Anchor,Publisher,Price,PublishDate from Book", mycon)
+        Dim da As New SqlDataAdapter("select ID,Name,Anchor,Publisher,Price,PublishDate from Book order by ID", mycon)
         da.Fill(ds, "Book")
         ' On an empty Book table this returns 1, and the caller adds 1, so the first book gets ID
         ' 2.
         If ds Is Nothing OrElse ds.Tables("Book").Rows.Count = 0 Then
             Return 1
         Else
-            ' The new ID comes from the last row as filled here, not from a MAX query. With IDs
-            ' 1..7 loaded, this returns 7 and the book gets 8.
+            ' The rows are filled in ID order, so the last row holds the highest ID. With IDs 1..7
+            ' loaded, this returns 7 and the book gets 8.
             Return ds.Tables("Book").Rows(ds.Tables("Book").Rows.Count - 1).Item("ID")
         End If
     End Function
