@@ -124,7 +124,9 @@ Partial Class BookAdd
                 ' Price is sent as the text typed in. AddWithValue with a String passes it as
                 ' nvarchar, so SQL Server does the conversion.
                 cmd.Parameters.AddWithValue("@Price", Me.TextBox5.Text)
-                cmd.Parameters.AddWithValue("@PublishDate", Me.TextBox6.Text)
+                ' The date is read here, as CheckData checked it, and sent as a datetime, so the
+                ' server's own date format can't swap day and month.
+                cmd.Parameters.AddWithValue("@PublishDate", CDate(Me.TextBox6.Text))
                 cmd.ExecuteNonQuery()
                 MessageBox.Show("恭喜你，保存成功！", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 '清空所有数据

@@ -101,7 +101,7 @@ Public Class BookMaintenance
             cmd.Parameters.AddWithValue("@Anchor", Me.TextBox1.Text)
             cmd.Parameters.AddWithValue("@Publisher", Me.TextBox2.Text)
             cmd.Parameters.AddWithValue("@Price", Me.TextBox3.Text)
-            cmd.Parameters.AddWithValue("@PublishDate", Me.TextBox4.Text)
+            cmd.Parameters.AddWithValue("@PublishDate", CDate(Me.TextBox4.Text))
             cmd.ExecuteNonQuery()
             MessageBox.Show("更新成功！", "恭喜", MessageBoxButtons.OK, MessageBoxIcon.Information)
             mycon.Close()

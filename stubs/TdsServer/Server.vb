@@ -142,6 +142,11 @@ Public Class Server
                     Case 4 : Return BitConverter.ToInt32(msg, p - 4)
                     Case Else : Return BitConverter.ToInt64(msg, p - 8)
                 End Select
+            Case &H6F ' DATETIMN: days since 1900-01-01, then 1/300 seconds since midnight
+                Dim size As Integer = msg(p + 2)
+                p += 3 + size
+                If size = 0 Then Return DBNull.Value
+                Return #1/1/1900#.AddDays(BitConverter.ToInt32(msg, p - 8)).AddMilliseconds(BitConverter.ToInt32(msg, p - 4) / 0.3)
             Case &HE7, &HEF, &HA7, &HAF ' NVARCHAR, NCHAR, VARCHAR, CHAR
                 Dim size As Integer = BitConverter.ToUInt16(msg, p + 8)
                 p += 10
