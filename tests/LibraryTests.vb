@@ -125,6 +125,9 @@ Public Class LibraryTests
         Assert.DoesNotContain("新书False", f.ComboBox1.Items.Cast(Of String)())
         Answer(Sub() f.ComboBox1.SelectedItem = "维护")
         Assert.Equal("作者", f.TextBox1.Text)
+        Dim found As Integer
+        Assert.Empty(Answer(Sub() found = f.GetID("维护", "Book")))
+        Assert.Equal(id, found)
         f.ComboBox1.Text = "维护二" : f.TextBox2.Text = "新出版社"
         Assert.Equal({"恭喜|更新成功！", "提醒|在Book_HisTory中更改也成功了!"}, Answer(AddressOf f.Button1.PerformClick))
         Assert.Equal("新出版社", Sql("select Publisher from Book where ID=@p0 and Name='维护二'", id))

@@ -65,18 +65,19 @@ Public Class BookMaintenance
         Dim rid As Integer
         Try
             If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim tt As New SqlParameter("@table", SqlDbType.VarChar, 10)
-            Dim oo As New SqlParameter("@Name", SqlDbType.Int, 4)
-            tt.Value = s3
+            Dim oo As New SqlParameter("@Name", SqlDbType.NVarChar, 50)
             oo.Value = s2
-            Dim bokstrsql As String = "select * from @table Where Name=@Name"
+            ' A table name can't be a parameter: s3 goes into the SQL as a bracketed name, its ]
+            ' doubled.
+            Dim bokstrsql As String = "select * from [" & s3.Replace("]", "]]") & "] Where Name=@Name"
             Dim bokmycmd As New SqlCommand(bokstrsql, mycon)
-            bokmycmd.Parameters.Add(tt)
             bokmycmd.Parameters.Add(oo)
             Dim bokmyread As SqlDataReader = bokmycmd.ExecuteReader()
             While bokmyread.Read
                 rid = bokmyread.Item("ID")
             End While
+            bokmyread.Close()
+            mycon.Close()
             id = rid
         Catch ex As Exception
             MessageBox.Show(ex.Message)
