@@ -168,6 +168,8 @@ Public Class BookMaintenance
             End While
             mycon.Close()
         Catch ex As Exception
+            ' Closing the connection closes the reader too, so the query below can run.
+            mycon.Close()
             MessageBox.Show(ex.Message)
         End Try
         ' This is outside the Try, so a failure here is not caught by this handler.
