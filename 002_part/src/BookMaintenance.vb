@@ -103,7 +103,12 @@ Public Class BookMaintenance
             cmd.Parameters.AddWithValue("@Publisher", Me.TextBox2.Text)
             cmd.Parameters.AddWithValue("@Price", Me.TextBox3.Text)
             cmd.Parameters.AddWithValue("@PublishDate", CDate(Me.TextBox4.Text))
-            cmd.ExecuteNonQuery()
+            ' No row changed (no book chosen, so ID1 is 0): nothing is reported as saved.
+            If cmd.ExecuteNonQuery() = 0 Then
+                mycon.Close()
+                MessageBox.Show("没有找到该书籍!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
             MessageBox.Show("更新成功！", "恭喜", MessageBoxButtons.OK, MessageBoxIcon.Information)
             mycon.Close()
             mycon.Open()
@@ -132,8 +137,11 @@ Public Class BookMaintenance
             cmd.Parameters.AddWithValue("@Name", Me.ComboBox1.Text)
             cmd.Parameters.AddWithValue("@Anchor", Me.TextBox1.Text)
             cmd.Parameters.AddWithValue("@Publisher", Me.TextBox2.Text)
-            cmd.ExecuteNonQuery()
-            MessageBox.Show("删除成功！", "恭喜", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If cmd.ExecuteNonQuery() = 0 Then
+                MessageBox.Show("没有找到该书籍!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Else
+                MessageBox.Show("删除成功！", "恭喜", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
             mycon.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
