@@ -133,6 +133,7 @@ Partial Class BookAdd
                 ClearData()
                 mycon.Close()
             Catch Ex As Exception
+                mycon.Close()
                 MessageBox.Show(Ex.Message)
             End Try
         End If
