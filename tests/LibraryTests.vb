@@ -46,7 +46,7 @@ Public Class LibraryTests
     <Fact> Sub LoginRefusesEmptyAndWrongPasswordsAndShowsHelp()
         Dim f As login = Open(Of login)()
         Assert.Equal({"提醒|用户名或密码不能为空"}, Answer(AddressOf f.Button1.PerformClick))
-        For i As Integer = 1 To 3
+        For i As Integer = 1 To 2
             f.TextBox1.Text = "wrong"
             Assert.Equal({"提醒|密码错误!请重新输入！"}, Answer(AddressOf f.Button1.PerformClick))
             Assert.Equal("", f.TextBox1.Text)

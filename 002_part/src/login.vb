@@ -54,7 +54,7 @@ Public Class login
         mycom.Parameters.AddWithValue("@Name", Convert.ToString(Me.ComboBox1.SelectedItem))
         If Not PasswordMatches(Me.TextBox1.Text, mycom.ExecuteScalar()) Then
             i += 1
-            If i > 3 Then
+            If i >= 3 Then
                 MsgBox("你已经3次输入错误密码！请下次在登陆吧！")
                 Me.Button1.Enabled = False
             Else
