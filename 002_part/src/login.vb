@@ -126,7 +126,7 @@ Public Class login
 
     Private Sub 书籍信息查询ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 书籍信息查询ToolStripMenuItem.Click
         Dim book_select As New Book_Select()
-        book_select.StartPosition = FormStartPosition.CenterParent
+        book_select.StartPosition = FormStartPosition.CenterScreen
         book_select.Show()
     End Sub
 

@@ -57,7 +57,7 @@ Public Class mainpro
 
     Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
         Dim newfrm As New Book_Select
-        newfrm.StartPosition = FormStartPosition.CenterParent
+        newfrm.StartPosition = FormStartPosition.CenterScreen
         newfrm.Show()
 
     End Sub
