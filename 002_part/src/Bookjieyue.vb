@@ -213,7 +213,10 @@ Partial Public Class Bookjieyue
             myreader.Close()
             mycon.Close()
         Catch ex As Exception
+            ' Without the reader's allowance nothing is lent.
+            mycon.Close()
             MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         '获取SID，用来作为存储过程的参数
         Try
@@ -229,7 +232,10 @@ Partial Public Class Bookjieyue
             mycon.Close()
             object2.Close()
         Catch ex As Exception
+            ' StudentsSID may still hold an earlier reader's SID, so nothing is lent.
+            mycon.Close()
             MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         'Bookjieyue表中插入新的借阅数据
         Try
@@ -295,7 +301,10 @@ Partial Public Class Bookjieyue
             mycon.Close()
             object2.Close()
         Catch ex As Exception
+            ' StudentsSID may still hold an earlier reader's SID, so nothing is returned.
+            mycon.Close()
             MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         'Bookjieyue表中归还，就是flag转变成 “0”
         Dim listview2_std_low_book_jie_id As Integer
