@@ -264,7 +264,6 @@ Partial Public Class Bookjieyue
             '重新在listview控件上填充数据
             FillDataToListView1()
 
-            MessageBox.Show("借阅成功!", "恭喜", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             mycon.Close()
 
             '现在向Book_HisTory表中插入新的采纳书的数据
@@ -279,8 +278,10 @@ Partial Public Class Bookjieyue
             mycmdd.Parameters.Add(myparameter51)
             mycmdd.ExecuteNonQuery()
             mycon.Close()
+            ' Success is shown only once the history row is written too.
+            MessageBox.Show("借阅成功!", "恭喜", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch ex As Exception
-            MessageBox.Show("请选择你要借阅的书籍!", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
@@ -329,7 +330,6 @@ Partial Public Class Bookjieyue
             FillDataToListView1()
             '重新在listview控件上填充数据
             FillDataToListView2()
-            MessageBox.Show("归还成功，谢谢使用！", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             mycon.Close()
 
             'Book_HisTory中插入新的数据
@@ -344,6 +344,7 @@ Partial Public Class Bookjieyue
             mycmd2.Parameters.Add(myparameter6)
             mycmd2.ExecuteNonQuery()
             mycon.Close()
+            MessageBox.Show("归还成功，谢谢使用！", "提醒", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
