@@ -69,9 +69,9 @@ Partial Class BookAdd
     End Sub
 
     Private Sub TextBox6_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox6.KeyPress
-        ' Pressing Enter (13) in the date box runs the same path as clicking the add button,
+        ' Pressing Enter in the date box runs the same path as clicking the add button,
         ' checks included.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             Me.Button1.PerformClick()
         End If
     End Sub

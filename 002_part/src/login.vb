@@ -30,13 +30,13 @@ Public Class login
         Catch ex As Exception
             Dim myString As String
 
-            myString = "数据库错误！请确保你已经正确安装了数据库，并且可以程序访问！" + Chr(13) + Chr(10) + "点击确定后，程序退出"
+            myString = "数据库错误！请确保你已经正确安装了数据库，并且可以程序访问！" + vbCrLf + "点击确定后，程序退出"
             MessageBox.Show(myString, "提醒", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Application.Exit()
         End Try
     End Sub
     Private Sub TextBox1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             Me.Button1.PerformClick()
         End If
     End Sub
@@ -89,8 +89,8 @@ Public Class login
     End Sub
     '帮助按钮
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim str1 As String = Chr(13) + Chr(10) & "关于用户：" + Chr(13) + Chr(10)
-        Dim str2 As String = "系统默认用户名为：admin　　　 " + Chr(13) + Chr(10) & "密码为：admin" + Chr(13) + Chr(10) & "登陆后请及时修改"
+        Dim str1 As String = vbCrLf & "关于用户：" + vbCrLf
+        Dim str2 As String = "系统默认用户名为：admin　　　 " + vbCrLf & "密码为：admin" + vbCrLf & "登陆后请及时修改"
         MsgBox(str1 + str2, vbInformation, "帮助信息")
     End Sub
     '托盘菜单事件
@@ -155,8 +155,8 @@ Public Class login
     End Sub
 
     Private Sub 关于系统ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 关于系统ToolStripMenuItem.Click
-        Dim str5 As String = Chr(13) + Chr(10) & "**********************************" + Chr(13) + Chr(10)
-        Dim str6 As String = "    欢迎使用　版权所有　盗版不究哦　　　 " + Chr(13) + Chr(10) & "                  当前版本:1.0                 "
+        Dim str5 As String = vbCrLf & "**********************************" + vbCrLf
+        Dim str6 As String = "    欢迎使用　版权所有　盗版不究哦　　　 " + vbCrLf & "                  当前版本:1.0                 "
         MsgBox(str5 + str6 + str5, vbInformation, "关于我")
     End Sub
 
