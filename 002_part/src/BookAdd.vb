@@ -76,7 +76,7 @@ Partial Class BookAdd
         End If
     End Sub
     '获取最大ID值
-    Private Function GetHeightID() As Integer
+    Private Function GetHighestID() As Integer
         ' This opens the connection only when it is closed, because Button1_Click may already have
         ' opened it.
         If mycon.State = ConnectionState.Closed Then
@@ -108,7 +108,7 @@ Partial Class BookAdd
                 '获取最大ID号
                 '设置参数
                 Dim id As Int32
-                id = GetHeightID()
+                id = GetHighestID()
                 Dim ID1 As New SqlParameter("@ID1", SqlDbType.Int, 4)
                 ID1.Value = id + 1
                 '设置sql插入语句
