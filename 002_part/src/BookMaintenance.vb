@@ -60,18 +60,18 @@ Public Class BookMaintenance
     ''' <summary>
     ''' Returns the ID of the last row read, or 0 when nothing matches or the query throws.
     ''' </summary>
-    Public Function GetID(ByVal s2 As String, ByVal s3 As String) As Integer
+    Public Function GetID(ByVal bookName As String, ByVal tableName As String) As Integer
         Dim id As Integer
         Dim rid As Integer
         Try
             If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim oo As New SqlParameter("@Name", SqlDbType.NVarChar, 50)
-            oo.Value = s2
-            ' A table name can't be a parameter: s3 goes into the SQL as a bracketed name, its ]
+            Dim nameParameter As New SqlParameter("@Name", SqlDbType.NVarChar, 50)
+            nameParameter.Value = bookName
+            ' A table name can't be a parameter: it goes into the SQL as a bracketed name, its ]
             ' doubled.
-            Dim bokstrsql As String = "select * from [" & s3.Replace("]", "]]") & "] Where Name=@Name"
+            Dim bokstrsql As String = "select * from [" & tableName.Replace("]", "]]") & "] Where Name=@Name"
             Dim bokmycmd As New SqlCommand(bokstrsql, mycon)
-            bokmycmd.Parameters.Add(oo)
+            bokmycmd.Parameters.Add(nameParameter)
             Dim bokmyread As SqlDataReader = bokmycmd.ExecuteReader()
             While bokmyread.Read
                 rid = bokmyread.Item("ID")
@@ -89,15 +89,15 @@ Public Class BookMaintenance
         If Not CheckData() Then Exit Sub
         Try
             If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim oo As New SqlParameter("@ID2", SqlDbType.Int, 4)
-            oo.Value = ID1
+            Dim idParameter As New SqlParameter("@ID2", SqlDbType.Int, 4)
+            idParameter.Value = ID1
             ' The row is found by ID1, not by name, so the edited text in ComboBox1 becomes the
             ' new name.
             Dim sql As String = "update Book set Name=@Name " & _
            ",Anchor=@Anchor,Publisher=@Publisher,Price=@Price" & _
            ",PublishDate=@PublishDate Where ID=@ID2 and Flag='0'"
             Dim cmd As New SqlCommand(sql, mycon)
-            cmd.Parameters.Add(oo)
+            cmd.Parameters.Add(idParameter)
             cmd.Parameters.AddWithValue("@Name", Me.ComboBox1.Text)
             cmd.Parameters.AddWithValue("@Anchor", Me.TextBox1.Text)
             cmd.Parameters.AddWithValue("@Publisher", Me.TextBox2.Text)
