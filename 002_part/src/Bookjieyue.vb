@@ -13,7 +13,7 @@ Partial Public Class Bookjieyue
     ''' Shared by the lend and return handlers: each sets StudentsSID and ListView_BookID, then
     ''' reuses them for both of its stored procedure calls.
     ''' </summary>
-    Dim ListView_BookID, StudentsSID, myset_Row As Integer
+    Dim ListView_BookID, StudentsSID As Integer
     '定义一个函数，用来检测是否选中了listview1控件中的某个项
     Public Function CheckButton2() As Boolean
         ' This returns True at the first selected item. An empty list returns False.
@@ -223,14 +223,14 @@ Partial Public Class Bookjieyue
             If mycon.State = ConnectionState.Closed Then mycon.Open()
             Dim mycmd2 As New SqlClient.SqlCommand("Select SID From Students Where " + "Sno=@Sno", mycon)
             mycmd2.Parameters.AddWithValue("@Sno", TextBox1.Text)
-            Dim object2 As SqlClient.SqlDataReader = mycmd2.ExecuteReader
-            Do While object2.Read
+            Dim myreader2 As SqlClient.SqlDataReader = mycmd2.ExecuteReader
+            Do While myreader2.Read
                 ' If several rows matched, the last SID read would win. IsCheckSno has already
                 ' required exactly one row.
-                StudentsSID = Val(object2.Item("SID"))
+                StudentsSID = Val(myreader2.Item("SID"))
             Loop
             mycon.Close()
-            object2.Close()
+            myreader2.Close()
         Catch ex As Exception
             ' StudentsSID may still hold an earlier reader's SID, so nothing is lent.
             mycon.Close()
@@ -240,12 +240,12 @@ Partial Public Class Bookjieyue
         'Bookjieyue表中插入新的借阅数据
         Try
             If mycon.State = ConnectionState.Closed Then mycon.Open()
-            Dim std_low_book_jie_id As Integer
+            Dim selectedIndex As Integer
             ' Only the first selected item is lent. CheckButton2 has already guaranteed at least
             ' one selection, so Item(0) exists.
-            std_low_book_jie_id = ListView1.SelectedIndices.Item(0)
+            selectedIndex = ListView1.SelectedIndices.Item(0)
             ' Val reads the leading number of the ID column text, for example "12" gives 12.
-            ListView_BookID = Val(ListView1.Items(std_low_book_jie_id).SubItems(0).Text)
+            ListView_BookID = Val(ListView1.Items(selectedIndex).SubItems(0).Text)
             Dim myparameter11 As New SqlClient.SqlParameter("@StudentsSID1", SqlDbType.Int)
             Dim myparameter21 As New SqlClient.SqlParameter("@ListView_BookID1", SqlDbType.Int)
             myparameter11.Value = StudentsSID
@@ -295,12 +295,12 @@ Partial Public Class Bookjieyue
             If mycon.State = ConnectionState.Closed Then mycon.Open()
             Dim mycmd2 As New SqlClient.SqlCommand("Select SID From Students Where " + "Sno=@Sno", mycon)
             mycmd2.Parameters.AddWithValue("@Sno", TextBox1.Text)
-            Dim object2 As SqlClient.SqlDataReader = mycmd2.ExecuteReader
-            Do While object2.Read
-                StudentsSID = Val(object2.Item("SID"))
+            Dim myreader2 As SqlClient.SqlDataReader = mycmd2.ExecuteReader
+            Do While myreader2.Read
+                StudentsSID = Val(myreader2.Item("SID"))
             Loop
             mycon.Close()
-            object2.Close()
+            myreader2.Close()
         Catch ex As Exception
             ' StudentsSID may still hold an earlier reader's SID, so nothing is returned.
             mycon.Close()
@@ -308,10 +308,10 @@ Partial Public Class Bookjieyue
             Exit Sub
         End Try
         'Bookjieyue表中归还，就是flag转变成 “0”
-        Dim listview2_std_low_book_jie_id As Integer
+        Dim selectedIndex As Integer
         ' This is safe outside the Try because CheckButton3 has already ensured a selected item.
-        listview2_std_low_book_jie_id = ListView2.SelectedIndices.Item(0)
-        ListView_BookID = Val(ListView2.Items(listview2_std_low_book_jie_id).SubItems(0).Text)
+        selectedIndex = ListView2.SelectedIndices.Item(0)
+        ListView_BookID = Val(ListView2.Items(selectedIndex).SubItems(0).Text)
         Try
             If mycon.State = ConnectionState.Closed Then mycon.Open()
             Dim myparameter1 As New SqlClient.SqlParameter("@StudentsSID1", SqlDbType.Int)
