@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Public Class login
 
     Inherits System.Windows.Forms.Form
-    Friend i As Integer
+    Friend wrongPasswordCount As Integer
 #Region " Windows Form Designer generated code "
 
     Public Sub New()
@@ -53,8 +53,8 @@ Public Class login
         Dim mycom As New SqlCommand(sqlString, mycon)
         mycom.Parameters.AddWithValue("@Name", Convert.ToString(Me.ComboBox1.SelectedItem))
         If Not PasswordMatches(Me.TextBox1.Text, mycom.ExecuteScalar()) Then
-            i += 1
-            If i >= 3 Then
+            wrongPasswordCount += 1
+            If wrongPasswordCount >= 3 Then
                 MsgBox("你已经3次输入错误密码！请下次在登陆吧！")
                 Me.Button1.Enabled = False
             Else
